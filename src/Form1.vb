@@ -64,7 +64,7 @@ Public Class Form1
         End If
     End Sub
     Private Sub tmrTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrTimer.Tick
-        strBufferIn = spPuertos.ReadExisting()
+        If spPuertos.BytesToRead > 0 Then strBufferIn = spPuertos.ReadExisting()
         If strBufferIn <> "" Then
             txtBufferIn.Text = strBufferIn
             strBufferIn = ""
