@@ -46,13 +46,18 @@ Public Class Form1
         ' "Connect".
         If btnConectar.Text = "Connect" Then
             spPuertos.PortName = cboPuertos.Text
+            Try
+                spPuertos.Open()
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+                Exit Sub
+            End Try
             btnConectar.Text = "Disconnect"
             btnEnviarDato.Enabled = True
             btnRightOff.Enabled = True
             btnAllOn.Enabled = True
            
             tmrTimer.Enabled = True
-            spPuertos.Open()
         ElseIf btnConectar.Text = "Disconnect" Then
             btnConectar.Text = "Connect"
             btnEnviarDato.Enabled = False
@@ -88,8 +93,8 @@ Public Class Form1
     Private Sub btnAllOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAllOn.Click
         Npictures2 = 0
         timetowait = Totaltime
-        ' A count of 0, from empty or non-numeric text, sends nothing.
-        Do While Npictures2 <> NPictures1
+        ' A count of 0 or less, or from empty or non-numeric text, sends nothing.
+        Do While Npictures2 < NPictures1
 
             spPuertos.DiscardOutBuffer()
             StrBufferOut = "1"
@@ -98,8 +103,9 @@ Public Class Form1
             ' This sends the same code as the On button, and the wait below is the exposure.
             StrBufferOut = "2"
             spPuertos.Write(StrBufferOut)
-            ' Seconds become milliseconds, so 2.5 gives 2500.
-            waiting = timetowait * 1000
+            ' Seconds become milliseconds, so 2.5 gives 2500. A negative time waits 0, and the
+            ' wait stops at Integer.MaxValue, the most that Sleep takes.
+            waiting = Math.Min(Math.Max(timetowait, 0) * 1000, Integer.MaxValue)
             ' Sleeping here blocks the UI thread, so the form and the receive timer stay frozen
             ' until every picture is done. For example, 10 pictures at 2.5 s take about 10 × (2.5
             ' + 2) = 45 s.

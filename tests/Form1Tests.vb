@@ -58,6 +58,11 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub ConnectAndDisconnectToggleTheCaptionButtonsAndPort()
+        ClickAndCloseMessage(form.btnDeterminarConexion)
+        form.cboPuertos.Text = device.PortName & "0"
+        ClickAndCloseMessage(form.btnConectar)
+        Assert.Equal("Connect", form.btnConectar.Text)
+        Assert.False(form.tmrTimer.Enabled OrElse form.btnAllOn.Enabled)
         Connect()
         Assert.Equal("Disconnect", form.btnConectar.Text)
         Assert.True(form.spPuertos.IsOpen)
