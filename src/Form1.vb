@@ -1,8 +1,8 @@
 Public Class Form1
     Dim StrBufferOut As String
     Dim strBufferIn As String
-    Dim NPictures1 As Decimal
-    Dim Npictures2 As Decimal
+    Dim PicturesToTake As Decimal
+    Dim PicturesTaken As Decimal
     Dim timetowait As Double
 
     Dim Totaltime As Double
@@ -91,10 +91,10 @@ Public Class Form1
     End Sub
 
     Private Sub btnAllOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAllOn.Click
-        Npictures2 = 0
+        PicturesTaken = 0
         timetowait = Totaltime
         ' A count of 0 or less, or from empty or non-numeric text, sends nothing.
-        Do While Npictures2 < NPictures1
+        Do While PicturesTaken < PicturesToTake
 
             spPuertos.DiscardOutBuffer()
             StrBufferOut = "1"
@@ -113,7 +113,7 @@ Public Class Form1
             spPuertos.DiscardOutBuffer()
             StrBufferOut = "3"
             spPuertos.Write(StrBufferOut)
-            Npictures2 = Npictures2 + 1
+            PicturesTaken = PicturesTaken + 1
             ' This fixed 2 s pause follows each Off, before the next picture starts.
             System.Threading.Thread.Sleep(2000)
 
@@ -124,7 +124,7 @@ Public Class Form1
         Dim count As Integer
         ' TryParse leaves 0 when the text is invalid.
         Integer.TryParse(NPictures.Text, count)
-        NPictures1 = count
+        PicturesToTake = count
     End Sub
     Private Sub Totaltimes_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Totaltimes.TextChanged
         Dim seconds As Double
