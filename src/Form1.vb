@@ -3,7 +3,6 @@ Public Class Form1
     Dim strBufferIn As String
     Dim PicturesToTake As Decimal
     Dim PicturesTaken As Decimal
-    Dim timetowait As Double
 
     Dim Totaltime As Double
     Dim waiting As Decimal
@@ -92,7 +91,6 @@ Public Class Form1
 
     Private Sub btnAllOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAllOn.Click
         PicturesTaken = 0
-        timetowait = Totaltime
         ' A count of 0 or less, or from empty or non-numeric text, sends nothing.
         Do While PicturesTaken < PicturesToTake
 
@@ -105,7 +103,7 @@ Public Class Form1
             spPuertos.Write(StrBufferOut)
             ' Seconds become milliseconds, so 2.5 gives 2500. A negative time waits 0, and the
             ' wait stops at Integer.MaxValue, the most that Sleep takes.
-            waiting = Math.Min(Math.Max(timetowait, 0) * 1000, Integer.MaxValue)
+            waiting = Math.Min(Math.Max(Totaltime, 0) * 1000, Integer.MaxValue)
             ' Sleeping here blocks the UI thread, so the form and the receive timer stay frozen
             ' until every picture is done. For example, 10 pictures at 2.5 s take about 10 × (2.5
             ' + 2) = 45 s.
